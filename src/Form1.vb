@@ -271,6 +271,7 @@ Public Class Form1
             '
             '--------------------------------逃げ処理-----------------------------------------------
             out = "G00Z2.5"
+            Me.rtxt_main.Text += out + vbCrLf
             '
         Next i
         '
@@ -1851,7 +1852,7 @@ Public Class Form1
     End Sub
 
     Private Sub Button3_Click_1(sender As System.Object, e As System.EventArgs) Handles Button_to_Terms_of_service.Click
-        Form3.Show()
+        Form2_Terms_of_service.Show()
     End Sub
 
     Private Sub txt_hukasa_TextChanged(sender As System.Object, e As System.EventArgs) Handles txt_hukasa.TextChanged
