@@ -35,10 +35,10 @@ Partial Class Form2_Terms_of_service
         Me.txt_terms.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.txt_terms.Size = New System.Drawing.Size(460, 200)
         Me.txt_terms.TabIndex = 0
-        Me.txt_terms.Text = "1. 本プログラムは、ねじ切り加工用のNCプログラムを作成するためのものです。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
-            "2. 出力されたNCプログラムは、加工の前に必ず内容を確認し、試し加工を行ってください。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
-            "3. 本プログラムの使用によって生じた不利益や損害等につきましては、当社は一切の責任を負いかねます。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
-            "4. 本プログラムを使用された場合は、本規約に同意されたものとみなします。"
+        Me.txt_terms.Text = "本プログラムは、ねじ切り加工用のNCプログラムを作成するためのものです。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+            "出力されたNCプログラムは、加工の前に必ず内容を確認し、試し加工を行ってください。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+            "本プログラムの使用によって生じた不利益や損害等につきましては、当社は一切の責任を負いかねます。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+            "本プログラムを使用された場合は、本規約に同意されたものとみなします。"
         '
         'Form2_Terms_of_service
         '

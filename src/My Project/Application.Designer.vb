@@ -2,9 +2,8 @@ Namespace My
 
     Partial Friend Class MyApplication
 
-        <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.ねじ切りプログラム.Form1
+            Me.MainForm = Form1
         End Sub
     End Class
 End Namespace
