@@ -88,8 +88,9 @@ Public Class Form1Tests
     End Sub
 
     ' M3 at depth -1 in two passes: an upcut helix of 4 half turns goes down from Z0 to -1, a downcut one of
-    ' 6 goes up from -1 to 0.5, each as one arc or 18 segments a half turn. Z words are followed through G90
-    ' and G91 from Z50, where the header leaves the tool.
+    ' 6 goes up from -1 to 0.5, each as one arc or 18 segments a half turn, and each pass retracts with G00
+    ' right after its closing arc. Z words are followed through G90 and G91 from Z50, where the header leaves
+    ' the tool.
     <Theory>
     <InlineData(True, True, True)>
     <InlineData(True, True, False)>
@@ -111,10 +112,14 @@ Public Class Form1Tests
             Dim halves = 2 * If(down, 6, 4)
             Assert.Equal(If(arcs, 0, halves * 18), b.Count(Function(l) l.Contains("Y") And l.Contains("Z")))
             Assert.Equal(If(arcs, halves, 0), b.Count(Function(l) l.Contains("I") And l.Contains("Z")))
-            Dim z = 50.0, inc = False, low = 50.0
+            Dim z = 50.0, inc = False, low = 50.0, last = ""
             Dim ends As New List(Of Double)
             For Each l In b.Where(Function(x) Not x.StartsWith("("))
-                If l.StartsWith("G00Z") Then ends.Add(z)
+                If l.StartsWith("G00Z") Then
+                    Assert.Matches("^(G0[23])?X-?[0-9.]+I-?[0-9.]+$", last)
+                    ends.Add(z)
+                End If
+                last = l
                 If l.Contains("G91") Then inc = True
                 If l.Contains("G90") Then inc = False
                 Dim m = Regex.Match(l, "Z(-?[0-9.]+)")
