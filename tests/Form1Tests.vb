@@ -81,9 +81,10 @@ Public Class Form1Tests
             Assert.Equal("0.01", f.txt_fz2.Text)
             Assert.Equal("0.075", f.txt_ae2.Text)
             Assert.Empty(Ui.Messages(Sub() f.cmd_calcu.PerformClick()))
-            Assert.Contains("S4000M03", Ui.Blocks(f))
-            Assert.Contains("G17G03X0.275I0.1375F120", Ui.Blocks(f))
-            Assert.Contains("G17G03X0.5I0.25F120", Ui.Blocks(f))
+            Dim b = Ui.Blocks(f)
+            Assert.Contains("S4000M03", b)
+            Assert.Contains("G17G03X0.275I0.1375F120", b)
+            Assert.Contains("G17G03X0.5I0.25F120", b)
         End Using
     End Sub
 
