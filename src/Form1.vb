@@ -63,9 +63,9 @@ Public Class Form1
             Exit Sub
         End If
 
-        ' tlrt counts how many of the five editable fields still equal the loaded value. The
-        ' comparison is on text, so "1000" and "1000.0" count as different. When all five match
-        ' nothing was edited, and the confirm button is not required.
+        ' tlrt counts how many of the six editable fields still equal the loaded value, which is 0
+        ' for the radius correction. The comparison is on text, so "1000" and "1000.0" count as
+        ' different. When all six match nothing was edited, and the confirm button is not required.
         tlrt = 0
         If txt_rpm1.Text = txt_rpm2.Text Then
             tlrt += 1
@@ -82,7 +82,10 @@ Public Class Form1
         If txt_ae.Text = txt_ae2.Text Then
             tlrt += 1
         End If
-        If tlrt = 5 Then
+        If txt_hrh.Text = "0" Then
+            tlrt += 1
+        End If
+        If tlrt = 6 Then
             reculf = True
         End If
         ' reculf is cleared by edits to rpm2, vf2, kaisu2 or hrh, and set by the confirm button.
@@ -102,6 +105,12 @@ Public Class Form1
         ' With a pass count of 0 the path loops emit nothing but the start and end blocks.
         nr = Integer.Parse(txt_kaisu2.Text)       ' 加工回数取得
         aez = Double.Parse(txt_ae2.Text)          ' 半径の逃げ量
+        ' rr holds 18 radii, and zero cut needs one more slot.
+        If nr > 18 Or (CheckBox2.Checked = True And nr > 17) Then
+            MessageBox.Show("切込み回数が多すぎます。", "ERROR")
+            txt_kaisu2.Focus()
+            Exit Sub
+        End If
 
         pitch2 = Double.Parse(txt_pich1.Text)
         zdp = Double.Parse(txt_hukasa.Text)
@@ -1784,6 +1793,12 @@ Public Class Form1
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
+        ' The radius correction and the tool row are filled in only with a material.
+        If cmb_hzai.SelectedIndex = -1 Then
+            MessageBox.Show("材質が選択されていません。", "ERROR")
+            cmb_hzai.Focus()
+            Exit Sub
+        End If
         ' Only rpm2, vf2, kaisu2 and hrh clear reculf. Writing txt_fz2 and txt_ae2 below leaves it
         ' set.
         reculf = True
@@ -1822,6 +1837,11 @@ Public Class Form1
     ' ------------------------------------------------深さチェック処理Ｖ202-------------------------------------------
     Private Sub Button1_Click_1(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         Dim zl As Double
+        If cmb_mneji.SelectedIndex = -1 Then
+            MessageBox.Show("工具が選択されていません。", "ERROR")
+            cmb_mneji.Focus()
+            Exit Sub
+        End If
         ' The allowed depth runs from -dat(22) up to -dat(5). For example pitch 0.5 and maximum 6
         ' allow -6 to -0.5.
         zl = -1.0 * Double.Parse(dat(5))              ' 1 ピッチ分の深さ取得

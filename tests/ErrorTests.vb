@@ -15,6 +15,10 @@ Public Class ErrorTests
             Assert.Equal({"入力確定ボタンを押してください。"}, Ui.Messages(Sub() f.cmd_calcu.PerformClick()))
             Assert.Equal("", f.rtxt_main.Text)
         End Using
+        Using f = Ui.Ready("MMTM", "M3", "-1", "SUS304")
+            f.txt_hrh.Text = "0.05"
+            Assert.Equal({"入力確定ボタンを押してください。"}, Ui.Messages(Sub() f.cmd_calcu.PerformClick()))
+        End Using
     End Sub
 
     <Fact>
